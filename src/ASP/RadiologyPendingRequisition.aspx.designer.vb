@@ -9,6 +9,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class radiology_radiologypendingrequisition_aspx
         Inherits Global.Radiology_RadiologyPendingRequisition
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -46,11 +47,11 @@ Namespace ASP
         End Sub
 
         Private Sub __RenderContent1(__w As HtmlTextWriter, parameterContainer As Control)
-            Me.WriteUTF8ResourceString(__w, 0, 8167, True)
+            Me.WriteUTF8ResourceString(__w, 0, 2985, True)
             __w.Write(HttpUtility.JavaScriptStringEncode(Request("EdnType")))
-            Me.WriteUTF8ResourceString(__w, 8167, 14958, True)
+            Me.WriteUTF8ResourceString(__w, 2985, 2480, True)
             __w.Write(HttpUtility.JavaScriptStringEncode(Request("EdnType")))
-            Me.WriteUTF8ResourceString(__w, 23125, 4192, True)
+            Me.WriteUTF8ResourceString(__w, 5465, 283, True)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -283,7 +284,7 @@ Namespace ASP
         <DebuggerNonUserCode()>
         Private Sub __BuildControl__control8(__ctrl As Control)
             Dim parser As IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(27317, 3335, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5748, 1273, True))
         End Sub
 
         <DebuggerNonUserCode()>
@@ -755,31 +756,31 @@ Namespace ASP
             Dim selection As HtmlGenericControl
             Dim pendingList As Repeater
             Dim parser As IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(30652, 686, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7021, 126, True))
             vvipLabel = __BuildControlLBlvvip()
             parser.AddParsedSubObject(vvipLabel)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(31338, 315, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7147, 57, True))
             vipLabel = __BuildControlLBLvip()
             parser.AddParsedSubObject(vipLabel)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(31653, 314, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7204, 56, True))
             hpLabel = __BuildControlLBLhp()
             parser.AddParsedSubObject(hpLabel)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(31967, 324, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7260, 56, True))
             ipLabel = __BuildControlLBLip()
             parser.AddParsedSubObject(ipLabel)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(32291, 313, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7316, 56, True))
             opLabel = __BuildControlLBLop()
             parser.AddParsedSubObject(opLabel)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(32604, 313, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7372, 63, True))
             emergencyLabel = __BuildControlLBLemergency()
             parser.AddParsedSubObject(emergencyLabel)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(32917, 320, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7435, 59, True))
             totalLabel = __BuildControlLBLtotal()
             parser.AddParsedSubObject(totalLabel)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(33237, 283, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7494, 145, True))
             selection = __BuildControlDivSelection()
             parser.AddParsedSubObject(selection)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(33520, 363, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7639, 107, True))
             pendingList = __BuildControlrptPendingList()
             parser.AddParsedSubObject(pendingList)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                </div>" & vbCrLf & "            </div>" & vbCrLf & "            </div>" & vbCrLf & "            <div id=""divSaveMessage"" style="""">" & vbCrLf & "                Data Saved." & vbCrLf & "            </div>" & vbCrLf & "        "))
@@ -792,7 +793,8 @@ Namespace ASP
             ctrl.TemplateControl = Me
             ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control3))
             ctrl.ID = "UpdParameter"
-            CType(ctrl, IAttributeAccessor).SetAttribute("style", "margin-top: 0px !important;")
+            Dim attributes As IAttributeAccessor = TryCast(CObj(ctrl), IAttributeAccessor)
+            If attributes IsNot Nothing Then attributes.SetAttribute("style", "margin-top: 0px !important;")
             Return ctrl
         End Function
 
@@ -804,7 +806,7 @@ Namespace ASP
             CType(ctrl, IAttributeAccessor).SetAttribute("class", "divHeadings")
             CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 100% !important;" & vbCrLf & "            box-sizing: border-box;")
             Dim parser As IParserAccessor = ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(33883, 555, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7746, 86, True))
             Return ctrl
         End Function
 
@@ -847,7 +849,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
             heading = __BuildControlDiv1()
             parser.AddParsedSubObject(heading)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(34438, 379, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7832, 128, True))
             clearButton = __BuildControlButton1()
             parser.AddParsedSubObject(clearButton)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
