@@ -4,7 +4,7 @@
 #   bash serve.sh test   the same on a fresh database, then runs the tests and stops the servers it started
 set -euo pipefail
 cd "$(dirname "$0")"
-PORT=${PORT:-8080}
+export PORT=${PORT:-8080}
 run=$PWD/.run
 db=src/App_Data/App.db
 page=http://127.0.0.1:$PORT/Radiology/RadiologyPendingRequisition.aspx
@@ -42,20 +42,20 @@ setsid nginx -c "$run/nginx.conf" -g 'daemon off;' > "$run/nginx.log" 2>&1 &
 echo $! >> "$run/servers.pid"
 
 stop() { kill $(cat "$run/servers.pid") 2>/dev/null || true; }
+up=
 for _ in $(seq 120); do
-    code=$(curl -s -o /dev/null -w '%{http_code}' "$page" || true)
-    if [ "$code" = 302 ] || [ "$code" = 200 ]; then break; fi
+    case $(curl -s -o /dev/null -w '%{http_code}' "$page" || true) in 200 | 302) up=1; break ;; esac
     sleep 1
 done
-if [ "$code" != 302 ] && [ "$code" != 200 ]; then
-    echo "The page does not answer (HTTP $code); see $run/*.log" >&2
+if [ -z "$up" ]; then
+    echo "The page does not answer; see $run/*.log" >&2
     stop
     exit 1
 fi
 
 if [ "${1:-}" = test ]; then
     trap 'stop; rm -f "$db"' EXIT
-    PORT=$PORT dotnet test tests/Tests.vbproj
+    dotnet test tests/Tests.vbproj
 else
     echo "Serving $page (sign in with any user code and the outlet OUT01); stop with: kill \$(cat .run/servers.pid)"
 fi

@@ -15,13 +15,15 @@ Public Class PageTests
     End Function
 
     <Fact>
-    Public Sub AfterSignInThePageListsTheOutletsRequisitionsOfYesterdayAndTodayAndTheRadiologyCategories()
+    Public Sub AfterSignInThePageListsTheOutletsRequisitionsOfYesterdayAndTodayTheRadiologyCategoriesAndItsEdnType()
         AddRows("INSERT INTO RAD_REQUEST (PR_SLNO, PRD_DATE, OU_CODE, PT_NO) VALUES (101, datetime('now', 'localtime', '-1 day'), 'H1', 'P1')," &
                 " (102, datetime('now', 'localtime'), 'H1', 'P2'), (103, datetime('now', 'localtime', '-2 days'), 'H1', 'P1'), (104, datetime('now', 'localtime'), 'H9', 'P1');")
 
-        Dim page As String = New Site().SignIn("H1").GetPage()
+        Dim page As String = New Site().SignIn("H1").Send(Site.PagePath & "?EdnType=1").Content.ReadAsStringAsync().Result
 
         Assert.Equal("101,102", Site.Listed(page))
+        Assert.Contains("LoadChecklistOf($(this), '1');", page)
+        Assert.Contains("LoadChecklistOf(checklistIcon, '1');", page)
         Assert.Contains("Mrs.Mary", page)
         Assert.Contains("<option value=""XR"">X-Ray</option>", page)
         Assert.Contains("<option value=""CT"">CT Scan</option>", page)

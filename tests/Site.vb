@@ -16,7 +16,7 @@ Friend Class Site
         .BaseAddress = New Uri("http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("PORT"), "8080"))}
 
     Friend Function SignIn(ByVal outlet As String) As Site
-        Send(PagePath.Replace("Radiology/RadiologyPendingRequisition", "Login"), New FormUrlEncodedContent(New Dictionary(Of String, String) From {{"UserCode", "U1"}, {"OutletCode", outlet}}))
+        Send("/Login.aspx", New FormUrlEncodedContent(New Dictionary(Of String, String) From {{"UserCode", "U1"}, {"OutletCode", outlet}}))
         Return Me
     End Function
 

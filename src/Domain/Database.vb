@@ -7,12 +7,10 @@ Namespace Cylaza.Mediware.CAS.Domain
     ' Values go in as the parameters @p0, @p1, ... in their order.
     Friend Class Database
 
-        Private Shared Function Factory() As DbProviderFactory
-            Return DbProviderFactories.GetFactory(ConfigurationManager.ConnectionStrings("App").ProviderName)
-        End Function
+        Private Shared ReadOnly Factory As DbProviderFactory = DbProviderFactories.GetFactory(ConfigurationManager.ConnectionStrings("App").ProviderName)
 
         Friend Shared Function Open() As DbConnection
-            Dim connection As DbConnection = Factory().CreateConnection()
+            Dim connection As DbConnection = Factory.CreateConnection()
             connection.ConnectionString = ConfigurationManager.ConnectionStrings("App").ConnectionString
             connection.Open()
             Return connection
@@ -21,7 +19,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         Friend Shared Function GetTable(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
             Dim table As New DataTable
             Using connection As DbConnection = Open(), command As DbCommand = CreateCommand(connection, sql, values)
-                Dim adapter As DbDataAdapter = Factory().CreateDataAdapter()
+                Dim adapter As DbDataAdapter = Factory.CreateDataAdapter()
                 adapter.SelectCommand = command
                 adapter.Fill(table)
             End Using

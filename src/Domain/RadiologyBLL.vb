@@ -19,7 +19,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 " LEFT JOIN PACKAGE K ON K.PK_CODE = R.PK_CODE LEFT JOIN IP_ADMISSION A ON A.IP_NO = R.IP_NO LEFT JOIN DOCTOR DR ON DR.DO_CODE = R.DO_CODE" &
                 " WHERE R.OU_CODE = @p0 AND R.PRC_STATUS = 'P' AND date(R.PRD_DATE) BETWEEN @p1 AND @p2" &
                 " AND (@p3 = '' OR EXISTS (SELECT 1 FROM RAD_REQUEST_ITEM I JOIN PROCEDURES D ON D.PD_CODE = I.PD_CODE WHERE I.PR_SLNO = R.PR_SLNO AND D.PC_CODE = @p3))" &
-                " AND (@p4 = '' OR (@p4 = 'I') = (IFNULL(R.IP_NO, '') <> ''))" &
+                " AND (@p4 = '' OR (@p4 = 'I' AND IFNULL(R.IP_NO, '') <> '') OR (@p4 = 'O' AND IFNULL(R.IP_NO, '') = ''))" &
                 " ORDER BY SlNo",
                 outletCode, fromDate.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture), toDate.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture), pcCode, type)
         End Function
