@@ -19,7 +19,7 @@ Public Class PageTests
         AddRows("INSERT INTO RAD_REQUEST (PR_SLNO, PRD_DATE, OU_CODE, PT_NO) VALUES (101, datetime('now', 'localtime', '-1 day'), 'H1', 'P1')," &
                 " (102, datetime('now', 'localtime'), 'H1', 'P2'), (103, datetime('now', 'localtime', '-2 days'), 'H1', 'P1'), (104, datetime('now', 'localtime'), 'H9', 'P1');")
 
-        Dim page As String = New Site().SignIn("H1").Send(Site.PagePath & "?EdnType=1").Content.ReadAsStringAsync().Result
+        Dim page As String = New Site().SignIn("H1").GetPage("?EdnType=1")
 
         Assert.Equal("101,102", Site.Listed(page))
         Assert.Contains("LoadChecklistOf($(this), '1');", page)

@@ -24,8 +24,8 @@ Friend Class Site
         Return If(content Is Nothing, client.GetAsync(path), client.PostAsync(path, content)).Result
     End Function
 
-    Friend Function GetPage() As String
-        Return Send(PagePath).Content.ReadAsStringAsync().Result
+    Friend Function GetPage(Optional ByVal query As String = "") As String
+        Return Send(PagePath & query).Content.ReadAsStringAsync().Result
     End Function
 
     ' Clicks Search on the page: posts it back with its hidden fields and the given values of the search bar.
