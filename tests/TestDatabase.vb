@@ -18,8 +18,9 @@ Friend Module TestDatabase
 
     ' A fresh database made from the shipped schema, holding the masters and the test's rows.
     Friend Function Create(ByVal rows As String) As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "radiology-tests-" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "radiology-tests")
         Directory.CreateDirectory(folder)
+        File.Delete(Path.Combine(folder, "App.db"))
         Execute(folder, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Schema.sql")) & Masters & rows)
         Return folder
     End Function
