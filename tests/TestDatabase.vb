@@ -1,6 +1,6 @@
-Imports System.Configuration
 Imports System.Data.Common
 Imports System.IO
+Imports Cylaza.Mediware.CAS.Domain
 
 ' Points the connection string's |DataDirectory| at a database folder and runs a test's SQL there.
 Friend Module TestDatabase
@@ -27,14 +27,9 @@ Friend Module TestDatabase
 
     Friend Sub Execute(ByVal folder As String, ByVal sql As String)
         AppDomain.CurrentDomain.SetData("DataDirectory", folder)
-        Dim setting As ConnectionStringSettings = ConfigurationManager.ConnectionStrings("App")
-        Using connection As DbConnection = DbProviderFactories.GetFactory(setting.ProviderName).CreateConnection()
-            connection.ConnectionString = setting.ConnectionString
-            connection.Open()
-            Using command As DbCommand = connection.CreateCommand()
-                command.CommandText = sql
-                command.ExecuteNonQuery()
-            End Using
+        Using connection As DbConnection = Database.Open(), command As DbCommand = connection.CreateCommand()
+            command.CommandText = sql
+            command.ExecuteNonQuery()
         End Using
     End Sub
 End Module
