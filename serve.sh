@@ -16,6 +16,7 @@ if [ ! -f "$db" ]; then cat src/App_Data/Schema.sql src/App_Data/Example.sql | s
 cat > "$run/nginx.conf" <<CONF
 pid $run/nginx.pid;
 error_log $run/nginx-error.log;
+user $(id -un) $(id -gn);
 events {}
 http {
     include /etc/nginx/mime.types;

@@ -45,9 +45,11 @@ Public Class PageTests
                 "INSERT INTO RAD_REQUEST_ITEM (PR_SLNO, PRN_ITEMSLNO, PD_CODE) VALUES (201, 1, 'X1'), (202, 1, 'X1'), (203, 1, 'X1'), (204, 1, 'X1'), (205, 1, 'C1');")
         Dim session As Site = New Site().SignIn("H2")
 
-        Dim page As String = session.Search(session.GetPage(), "10/01/2025", "11/01/2025", "XR", "O")
+        Dim page As String = session.Search(session.GetPage(), "10/01/2025", "11/01/2025", "0", "")
+        Assert.Equal("201,202,203,205", Site.Listed(page))
 
-        Assert.Equal("201,203", Site.Listed(page))
+        ' Searching again posts back the listed page, a body that nginx keeps in a file.
+        Assert.Equal("201,203", Site.Listed(session.Search(page, "10/01/2025", "11/01/2025", "XR", "O")))
     End Sub
 
     <Fact>
