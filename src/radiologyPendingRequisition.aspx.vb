@@ -120,7 +120,7 @@ Partial Class Radiology_RadiologyPendingRequisition
         Dim pos As Integer = 0
         For Each m As Match In Regex.Matches(text, Regex.Escape(filter), RegexOptions.IgnoreCase)
             sb.Append(HttpUtility.HtmlEncode(text.Substring(pos, m.Index - pos)))
-            sb.Append("<span style='color:red'>").Append(HttpUtility.HtmlEncode(filter)).Append("</span>")
+            sb.Append("<span style='color:red'>").Append(HttpUtility.HtmlEncode(m.Value)).Append("</span>")
             pos = m.Index + m.Length
         Next
         sb.Append(HttpUtility.HtmlEncode(text.Substring(pos)))
@@ -152,7 +152,7 @@ Partial Class Radiology_RadiologyPendingRequisition
             CmbCategory.Items.Insert(0, New ListItem("ALL", "0"))
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
-
+            _genFun.RunScript(Me, "ShowError('Error','Failed to load Category ');", True)
         Finally
         End Try
     End Sub
@@ -168,7 +168,9 @@ Partial Class Radiology_RadiologyPendingRequisition
         Dim _genFun As New GenFunction
         Dim hsp As New HospitalSettingsDto
         Try
-
+            If Len(HttpContext.Current.Session("UserCode")) <= 0 Then
+                Return "Session Expired"
+            End If
 
             Dim VisitNo As String = ""
             Dim patientNo As String = ""
@@ -315,7 +317,7 @@ Partial Class Radiology_RadiologyPendingRequisition
             Dim sAddTxt = ""
             If sType = "DocName" Then
                 Dim bll As New CssdBLL
-                dt = bll.GetDoctorsForRadiology("")
+                dt = bll.GetDoctorsForRadiology(paramData("sFilter"))
                 If dt.Rows.Count > 0 Then
                     stbAdd.AppendLine("<Ul>")
                     For Each dr As DataRow In dt.Rows
@@ -354,6 +356,9 @@ FunEnd:
         Dim ptrequestList As New List(Of PendingDetailsDto)
 
         Try
+            If Len(HttpContext.Current.Session("UserCode")) <= 0 Then
+                Return "Session Expired"
+            End If
             Dim billdet As String = paramData("billDetail").ToString
             Dim billdetList() As String
             Dim arrstr As New ArrayList

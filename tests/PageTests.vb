@@ -16,15 +16,22 @@ Public Class PageTests
 
     <Fact>
     Public Sub AfterSignInThePageListsTheOutletsRequisitionsOfYesterdayAndTodayTheRadiologyCategoriesAndItsEdnType()
-        AddRows("INSERT INTO RAD_REQUEST (PR_SLNO, PRD_DATE, OU_CODE, PT_NO) VALUES (101, datetime('now', 'localtime', '-1 day'), 'H1', 'P1')," &
-                " (102, datetime('now', 'localtime'), 'H1', 'P2'), (103, datetime('now', 'localtime', '-2 days'), 'H1', 'P1'), (104, datetime('now', 'localtime'), 'H9', 'P1');")
+        AddRows("INSERT INTO PATIENT VALUES ('P10', '2', 'Anne ""Nan"" Lee', '1975-03-03', 'F', 'G', '5550010', NULL, 'Lane 3', NULL);" &
+                "INSERT INTO RAD_REQUEST (PR_SLNO, PRD_DATE, OU_CODE, PT_NO, PRC_REMARKS) VALUES (101, datetime('now', 'localtime', '-1 day'), 'H1', 'P1', 'Creatinine < 1.2 & ""stable""')," &
+                " (102, datetime('now', 'localtime'), 'H1', 'P2', NULL), (103, datetime('now', 'localtime', '-2 days'), 'H1', 'P1', NULL), (104, datetime('now', 'localtime'), 'H9', 'P1', NULL)," &
+                " (105, datetime('now', 'localtime'), 'H1', 'P10', NULL);")
 
         Dim page As String = New Site().SignIn("H1").GetPage("?EdnType=1")
 
-        Assert.Equal("101,102", Site.Listed(page))
+        Assert.Equal("101,102,105", Site.Listed(page))
         Assert.Contains("LoadChecklistOf($(this), '1');", page)
         Assert.Contains("LoadChecklistOf(checklistIcon, '1');", page)
         Assert.Contains("Mrs.Mary", page)
+        ' A patient's name and a requisition's remarks are shown as text, in the cells and their titles.
+        Assert.Contains("title=""Mrs.Anne &quot;Nan&quot; Lee""", page)
+        Assert.DoesNotContain("""Nan""", page)
+        Assert.Contains("title="" Creatinine &lt; 1.2 &amp; &quot;stable&quot;""", page)
+        Assert.DoesNotContain("< 1.2", page)
         Assert.Contains("<option value=""XR"">X-Ray</option>", page)
         Assert.Contains("<option value=""CT"">CT Scan</option>", page)
         Assert.DoesNotContain("Laboratory", page)
@@ -78,15 +85,16 @@ Public Class PageTests
         Assert.Contains("id='txtDocName1'", withoutChecklist)
         Assert.DoesNotContain("clsChecklistRem", withoutChecklist)
         Assert.Contains("clsAddChecklist", session.CallMethod("LoadChecklist", Checklist("302", "P1", "V31", "1")))
+        Assert.Equal("Session Expired", New Site().CallMethod("LoadChecklist", Checklist("301", "P1")))
     End Sub
 
     <Fact>
     Public Sub LoadAjaxListsTheRadiologyDoctorsAndTheNursesOfTheFilterAfterSignIn()
         Dim session As Site = New Site().SignIn("H5")
 
-        Dim doctors As String = session.CallMethod("LoadAjax", New Dictionary(Of String, String) From {{"Type", "DocName"}, {"sFilter", "ay"}, {"Ctrl", "txtDocName1"}})
-        Assert.Contains("InsertRadiologist('Dr Ray','D1','txtDocName1');"">Dr R<span style='color:red'>ay</span></a>", doctors)
-        Assert.Contains("'Dr Beam','D3'", doctors)
+        Dim doctors As String = session.CallMethod("LoadAjax", New Dictionary(Of String, String) From {{"Type", "DocName"}, {"sFilter", "e"}, {"Ctrl", "txtDocName1"}})
+        Assert.Contains("InsertRadiologist('Dr Beam','D3','txtDocName1');"">Dr B<span style='color:red'>e</span>am</a>", doctors)
+        Assert.DoesNotContain("Dr Ray", doctors)
         Assert.DoesNotContain("Dr Gen", doctors)
         Dim nurses As String = session.CallMethod("LoadAjax", New Dictionary(Of String, String) From {{"Type", "NurName"}, {"sFilter", "ell"}, {"Ctrl", "txtNurName1"}})
         Assert.Contains("InsertNurse('Bella','2','txtNurName1');", nurses)
@@ -101,9 +109,11 @@ Public Class PageTests
                 "INSERT INTO RAD_REQUEST_ITEM VALUES (401, 1, 'C1', NULL, NULL);" &
                 "INSERT INTO RAD_CHECKLIST (RCN_SLNO, PR_SLNO, PRN_ITEMSLNO) VALUES (41, 401, 1);")
         Dim session As Site = New Site().SignIn("H4")
+        Dim details As New Dictionary(Of String, String) From {
+            {"billDetail", "1,Dr Beam,D3,Bella,2,P2,C1,401,1~"}, {"RemarkDetail", "41,plain ok,iv ok,rectal ok,oral ok,mannitol ok~"}}
 
-        Assert.Equal("Success", session.CallMethod("EnterDetails", New Dictionary(Of String, String) From {
-            {"billDetail", "1,Dr Beam,D3,Bella,2,P2,C1,401,1~"}, {"RemarkDetail", "41,plain ok,iv ok,rectal ok,oral ok,mannitol ok~"}}))
+        Assert.Equal("Session Expired", New Site().CallMethod("EnterDetails", details))
+        Assert.Equal("Success", session.CallMethod("EnterDetails", details))
 
         Dim saved As String = session.CallMethod("LoadChecklist", Checklist("401", "P2"))
         Assert.Contains("value='Dr Beam'           data-Code= 'D3'", saved)

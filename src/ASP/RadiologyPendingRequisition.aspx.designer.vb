@@ -418,8 +418,8 @@ Namespace ASP
         Public Sub __DataBind__control17(sender As Object, e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-            target.SetDataBoundString(0, Convert.ToString(Replace(CStr(Eval("SAC_ALIAS") + "." + Eval("PTC_PTNAME")), "..", "."), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(1, Convert.ToString(Replace(CStr(Eval("SAC_ALIAS") + "." + Eval("PTC_PTNAME")), "..", "."), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, HttpUtility.HtmlEncode(Convert.ToString(Replace(CStr(Eval("SAC_ALIAS") + "." + Eval("PTC_PTNAME")), "..", "."), CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(1, HttpUtility.HtmlEncode(Convert.ToString(Replace(CStr(Eval("SAC_ALIAS") + "." + Eval("PTC_PTNAME")), "..", "."), CultureInfo.CurrentCulture)))
         End Sub
 
         <DebuggerNonUserCode()>
@@ -505,8 +505,8 @@ Namespace ASP
         Public Sub __DataBind__control22(sender As Object, e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-            target.SetDataBoundString(0, Convert.ToString(Container.DataItem("PTC_MOBILE"), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(1, Convert.ToString(TrimString(Container.DataItem("PTC_MOBILE"), 10), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, HttpUtility.HtmlEncode(Convert.ToString(Container.DataItem("PTC_MOBILE"), CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(1, HttpUtility.HtmlEncode(Convert.ToString(TrimString(Container.DataItem("PTC_MOBILE"), 10), CultureInfo.CurrentCulture)))
         End Sub
 
         <DebuggerNonUserCode()>
@@ -539,8 +539,8 @@ Namespace ASP
         Public Sub __DataBind__control24(sender As Object, e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-            target.SetDataBoundString(0, Convert.ToString(Container.DataItem("PTC_EMAIL"), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(1, Convert.ToString(TrimString(Container.DataItem("PTC_EMAIL"), 15), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, HttpUtility.HtmlEncode(Convert.ToString(Container.DataItem("PTC_EMAIL"), CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(1, HttpUtility.HtmlEncode(Convert.ToString(TrimString(Container.DataItem("PTC_EMAIL"), 15), CultureInfo.CurrentCulture)))
         End Sub
 
         <DebuggerNonUserCode()>
@@ -577,12 +577,12 @@ Namespace ASP
         Public Sub __DataBind__control26(sender As Object, e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-            target.SetDataBoundString(0, Convert.ToString(Container.DataItem("PROCDESC"), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(1, Convert.ToString(Container.DataItem("PROCDESC"), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(2, Convert.ToString(Container.DataItem("Remarks").ToString(), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(3, Convert.ToString(Container.DataItem("Remarks").ToString(), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(4, Convert.ToString(Container.DataItem("PTC_LOADD1") + IIf(IsDBNull(Container.DataItem("PTC_LOADD2")), "", ", " + Container.DataItem("PTC_LOADD2")), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(5, Convert.ToString(TrimString(Container.DataItem("PTC_LOADD1") + IIf(IsDBNull(Container.DataItem("PTC_LOADD2")), "", ", " + Container.DataItem("PTC_LOADD2")), 25), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, HttpUtility.HtmlEncode(Convert.ToString(Container.DataItem("PROCDESC"), CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(1, HttpUtility.HtmlEncode(Convert.ToString(Container.DataItem("PROCDESC"), CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(2, HttpUtility.HtmlEncode(Convert.ToString(Container.DataItem("Remarks").ToString(), CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(3, HttpUtility.HtmlEncode(Convert.ToString(Container.DataItem("Remarks").ToString(), CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(4, HttpUtility.HtmlEncode(Convert.ToString(Container.DataItem("PTC_LOADD1") + IIf(IsDBNull(Container.DataItem("PTC_LOADD2")), "", ", " + Container.DataItem("PTC_LOADD2")), CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(5, HttpUtility.HtmlEncode(Convert.ToString(TrimString(Container.DataItem("PTC_LOADD1") + IIf(IsDBNull(Container.DataItem("PTC_LOADD2")), "", ", " + Container.DataItem("PTC_LOADD2")), 25), CultureInfo.CurrentCulture)))
         End Sub
 
         <DebuggerNonUserCode()>
@@ -619,10 +619,10 @@ Namespace ASP
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
             target.SetDataBoundString(0, Convert.ToString(IIf(Container.DataItem("IP_NO").ToString().Trim() <> "", "IP", "OP"), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(1, Convert.ToString(Container.DataItem("bdc_no").ToString(), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(1, HttpUtility.HtmlEncode(Convert.ToString(Container.DataItem("bdc_no").ToString(), CultureInfo.CurrentCulture)))
             target.SetDataBoundString(2, Convert.ToString(IIf(Container.DataItem("IP_NO").ToString().Trim() <> "", "/", ""), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(3, Convert.ToString(Container.DataItem("nsc_desc").ToString(), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(4, Convert.ToString(Container.DataItem("DOC_NAME"), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(3, HttpUtility.HtmlEncode(Convert.ToString(Container.DataItem("nsc_desc").ToString(), CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(4, HttpUtility.HtmlEncode(Convert.ToString(Container.DataItem("DOC_NAME"), CultureInfo.CurrentCulture)))
         End Sub
 
         <DebuggerNonUserCode()>
