@@ -53,7 +53,6 @@ Partial Class Radiology_RadiologyPendingRequisition
     Private Sub FillSearchRepeater()
         Try
             Dim tmpDt As New DataTable
-            Dim lsMsg As String = ""
             Dim hspDto As New HospitalSettingsDto
             Dim settingsBll As New Cylaza.Mediware.CAS.Domain.SettingsBLL
             hspDto = settingsBll.GetHospitalSettings()
@@ -166,7 +165,6 @@ Partial Class Radiology_RadiologyPendingRequisition
         Dim invbll As New InvestigationBLL
         Dim dt As New DataTable
         Dim _genFun As New GenFunction
-        Dim hsp As New HospitalSettingsDto
         Try
             If Len(HttpContext.Current.Session("UserCode")) <= 0 Then
                 Return "Session Expired"
@@ -180,7 +178,6 @@ Partial Class Radiology_RadiologyPendingRequisition
             Dim ipno As String = ""
             Dim visitdate As Date
 
-            Dim edntype As Integer = "1"
             Dim prevPdCode As String = ""
 
 
@@ -274,7 +271,6 @@ Partial Class Radiology_RadiologyPendingRequisition
                     PHpt = PHpt & "          runat='server' />"
                     PHpt = PHpt & "     </td>"
                     PHpt = PHpt & " </tr>"
-                    edntype = edntype + 1
                     prevPdCode = dtr("PD_CODE")
                 Next
                 PHpt = PHpt & "</tbody></table>"
@@ -286,7 +282,6 @@ Partial Class Radiology_RadiologyPendingRequisition
 
             End If
         Catch ex As Exception
-            _genFun = New GenFunction
             _genFun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             res = ""
         End Try
@@ -301,7 +296,6 @@ Partial Class Radiology_RadiologyPendingRequisition
         Dim ret As String
         Dim stbAdd As New StringBuilder
         Dim dt As New DataTable
-        Dim resultBll As New LabResultBLL
 
         Try
             If Len(HttpContext.Current.Session("UserCode")) <= 0 Then
@@ -352,7 +346,6 @@ FunEnd:
     Public Shared Function EnterDetails(paramData As Dictionary(Of String, String)) As String
         Dim result As String
         Dim _genFun As New GenFunction
-        Dim counter As Integer
         Dim ptrequestList As New List(Of PendingDetailsDto)
 
         Try
@@ -369,7 +362,6 @@ FunEnd:
                 End If
             Next
             For Each ar In arrstr
-                counter += 1
                 Dim firstS As String = ar.ToString.Substring(0, 1)
                 If firstS = "," Then
                     ar = ar.ToString.Remove(0, 1)
@@ -398,7 +390,6 @@ FunEnd:
                 End If
             Next
             For Each ar In arrRemstr
-                counter += 1
                 Dim firstS As String = ar.ToString.Substring(0, 1)
                 If firstS = "," Then
                     ar = ar.ToString.Remove(0, 1)
@@ -414,7 +405,6 @@ FunEnd:
                 rembillList.Add(checkRem)
             Next
             Dim retv As Object
-            retv = New Object()
 
             retv = New RadiologyBLL().UpdateRequestDetails(ptrequestList, rembillList)
             If TypeOf (retv) Is Boolean Then

@@ -11,8 +11,4 @@ Namespace Cylaza.Mediware.CAS.Domain
     Public Class HospitalSettingsDto
     End Class
 
-    ' The page creates it and calls nothing on it.
-    Public Class LabResultBLL
-    End Class
-
 End Namespace
